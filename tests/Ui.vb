@@ -81,8 +81,11 @@ Friend Class Ui
                 Messages.Add(Field(dialog, "msgbox_text"))
                 dialog.BeginInvoke(New Action(Sub() dialog.DialogResult = Answer))
             ElseIf kind = "AboutForm" Then
-                OnAbout(dialog)
-                dialog.Close()
+                Try
+                    OnAbout(dialog)
+                Finally
+                    dialog.Close()
+                End Try
             ElseIf kind = "DialogForm" Then
                 Field(Form.OpenFileDialog1, "fileNameComboBox").Text = FileToOpen
                 Field(Form.OpenFileDialog1, "openSaveButton").PerformClick()
