@@ -45,7 +45,6 @@ Friend Class Ui
                     Form = New MainForm()
                     Form.Show()
                     steps()
-                    WaitWhile(Function() Form.BackgroundWorker1.IsBusy)
                 Catch ex As Exception
                     failure = ex
                 End Try
@@ -96,9 +95,11 @@ Friend Class Ui
     ''' <summary>Reads a private field of the Mono Windows Forms dialogs that the program shows.</summary>
     Private Shared Function Field(owner As Object, name As String) As Object
         Dim type As Type = owner.GetType()
-        Do Until type.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic) IsNot Nothing
+        Dim info As FieldInfo = type.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic)
+        Do While info Is Nothing
             type = type.BaseType
+            info = type.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic)
         Loop
-        Return type.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(owner)
+        Return info.GetValue(owner)
     End Function
 End Class
