@@ -64,9 +64,10 @@ Public Class AboutForm
 
         AssemblyVersion = System.Reflection.Assembly.GetExecutingAssembly().GetName().Version
         Me.RichTextBoxAbout.AppendText(" " + GetStringFromResource("ResStringVersion") + " " + AssemblyVersion.ToString() + " " + GetStringFromResource("ResStringCopyright") + " ")
-        ' The colour applies to the text appended from here on, not to what is already shown.
+        ' Only the author name is red: the box's own colour is restored for the text that follows.
         Me.RichTextBoxAbout.SelectionColor = Color.Red
         Me.RichTextBoxAbout.AppendText("BralaVan" + vbCrLf)
+        Me.RichTextBoxAbout.SelectionColor = Me.RichTextBoxAbout.ForeColor
         Me.RichTextBoxAbout.AppendText(vbCrLf)
         Me.RichTextBoxAbout.AppendText(GetStringFromResource("ResStringAbout1") + vbCrLf)
         Me.RichTextBoxAbout.AppendText(vbCrLf)

@@ -4,7 +4,7 @@ Imports System.ComponentModel
 
 Public Class MainForm
 
-    Dim SourceFileLength, SourceFileLengthProcessed As Integer
+    Dim SourceFileLength, SourceFileLengthProcessed As Long
     Dim AtomToCleanFound As Boolean
     Dim AtomCounter, Phase As Integer
     Dim ExecutionCounter As Integer = 0
@@ -167,7 +167,7 @@ Public Class MainForm
                                  ByRef SourceFileReader As BinaryReader, _
                                  ByRef DestinationFileWriter As BinaryWriter, _
                                  ByVal WriteDestinationFile As Boolean, _
-                                 ByVal MaxDataBytesToRead As Integer, _
+                                 ByVal MaxDataBytesToRead As Long, _
                                  ByRef BytesRead As Integer, _
                                  ByVal ExpectedAtomType As String, _
                                  ByRef NumberOfBytesSkippedInThisAtom As Integer) _
@@ -423,9 +423,8 @@ Public Class MainForm
 
         Dim BytesRead As Integer
         Dim SourceFileReader As BinaryReader = New BinaryReader(File.Open(SourceFileName, FileMode.Open, FileAccess.Read))
-        ' Even the scan-only pass opens the destination with FileMode.Create, creating or
-        ' truncating it. The writing pass truncates it again before writing.
-        Dim DestinationFileWriter As BinaryWriter = New BinaryWriter(File.Open(DestinationFileName, FileMode.Create))
+        ' Only the writing pass creates the destination. The scan-only pass writes nothing.
+        Dim DestinationFileWriter As BinaryWriter = New BinaryWriter(If(WriteDestinationFile, File.Open(DestinationFileName, FileMode.Create), Stream.Null))
 
         ' Initialize File Pointer Position and File Length 
         SourceFileLength = SourceFileReader.BaseStream.Length
@@ -439,7 +438,7 @@ Public Class MainForm
             Return False
         End If
         ' The MP4 file can now be parsed
-        Dim MaxNumberOfBytesToProcess As Integer = SourceFileLength
+        Dim MaxNumberOfBytesToProcess As Long = SourceFileLength
         ' The first atom is a File Type Box (or Movie Header Box which means not supported)
         If Not ProcessAtom("", _
                            SourceFileReader, _
@@ -555,27 +554,32 @@ Public Class MainForm
 
         ' Dir returns an empty string when nothing matches, so a non-empty result means the
         ' destination exists. It is sent to the Recycle Bin before the worker starts. A cancel in
-        ' the shell dialog throws.
+        ' the shell dialog, or a destination that cannot be removed, stops here.
         If Dir(DestinationFile) <> "" Then
             Dim Answer As MsgBoxResult
             Answer = MsgBox(GetStringFromResource("ResStringOverwrite"), MsgBoxStyle.Question Or MsgBoxStyle.YesNo, GetStringFromResource("ResStringWarning"))
             If Answer = MsgBoxResult.No Then
                 Return
             End If ' user aborted the transaction
-            My.Computer.FileSystem.DeleteFile(DestinationFile, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.ThrowException)
+            Try
+                My.Computer.FileSystem.DeleteFile(DestinationFile, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.ThrowException)
+            Catch ex As Exception
+                MsgBox(ex.Message(), MsgBoxStyle.Critical, GetStringFromResource("ResStringError"))
+                Return
+            End Try
         End If
 
         ' Start the asynchronous operation.
         ResetProgressBar()
-        BackgroundWorker1.RunWorkerAsync()
+        BackgroundWorker1.RunWorkerAsync(New String() {SourceFile, DestinationFile})
 
 
     End Sub
 
     Private Sub backgroundWorker1_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' Do some time-consuming work on this thread.
-        Dim SourceFile As String = TextBoxSourceFile.Text
-        Dim DestinationFile As String = TextBoxDestinationFile.Text
+        Dim SourceFile As String = e.Argument(0)
+        Dim DestinationFile As String = e.Argument(1)
 
         ' Kept in a field so the parsing helpers can report progress and check cancellation.
         worker = CType(sender, BackgroundWorker)

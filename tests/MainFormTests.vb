@@ -90,6 +90,29 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
+    Public Sub CleanReadsSourceOver2GB()
+        Dim head As Byte() = Ftyp.Concat(Atom("moov", Atom("udta", Atom("Xtra", B("x")), Mdat))).ToArray()
+        Using stream As FileStream = File.Create(Source)
+            stream.Write(head, 0, head.Length)
+            stream.SetLength(Integer.MaxValue + 100L)
+        End Using
+        Try
+            Ui.Run(Sub()
+                       Ui.Click(Ui.Form.ButtonSelectSource)
+                       Ui.Click(Ui.Form.ButtonCleanFile)
+                   End Sub)
+            Assert.StartsWith(GetStringFromResource("ResStringCleanSuccessful1"), Ui.Messages(0))
+            Using reader As New BinaryReader(File.OpenRead(Destination))
+                Assert.Equal(Ftyp.Concat(Atom("moov", Atom("udta", Mdat))).ToArray(), reader.ReadBytes(head.Length - 9))
+            End Using
+            Assert.Equal(Integer.MaxValue + 100L - 9, New FileInfo(Destination).Length)
+        Finally
+            File.Delete(Source)
+            File.Delete(Destination)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AboutShowsBoldTitleVersionAndLinesOfCurrentLanguage()
         Dim copied As String = Nothing
         Ui.OnAbout = Sub(about)
@@ -131,7 +154,7 @@ Public Class MainFormTests
     <InlineData("ResStringErrorInvalidSourceFile")>
     <InlineData("ResStringErrorInvalidAtomLength")>
     <InlineData("ResStringErrorAtomWithNullLength")>
-    Public Sub InvalidSourceStopsWithErrorAndEmptyDestination(errorName As String)
+    Public Sub InvalidSourceStopsWithErrorAndNoDestination(errorName As String)
         Dim pad As Byte() = B(New String("p"c, 90))
         Dim files As New Dictionary(Of String, Byte()()) From {
             {"ResStringErrorFileTooSmall", {Ftyp, Atom("moov", B("short"))}},
@@ -140,14 +163,14 @@ Public Class MainFormTests
             {"ResStringErrorAtomWithNullLength", {Ftyp, Atom("moov", Head(0, "free"), pad)}}}
         Ui.Run(Sub() Clean(files(errorName)))
         Assert.Contains(GetStringFromResource(errorName), Ui.Messages)
-        Assert.Equal(0, New FileInfo(Destination).Length)
+        Assert.False(File.Exists(Destination))
     End Sub
 
     <Fact>
     Public Sub XtraAndMetaOutsideUdtaAreKeptAndReportedAsNothingToClean()
         Ui.Run(Sub() Clean(Ftyp, Atom("moov", Atom("Xtra", B("kept")), Atom("trak", Atom("meta", B("kept")))), Mdat))
         Assert.Equal({GetStringFromResource("ResStringNoXtraAtom")}, Ui.Messages)
-        Assert.Equal(0, New FileInfo(Destination).Length)
+        Assert.False(File.Exists(Destination))
     End Sub
 
     <Fact>
@@ -156,6 +179,21 @@ Public Class MainFormTests
         Ui.Answer = DialogResult.No
         Ui.Run(Sub() Clean(Ftyp, Atom("moov", Atom("udta", Atom("Xtra", B("x")))), Mdat))
         Assert.Equal({GetStringFromResource("ResStringOverwrite")}, Ui.Messages)
+        Assert.Equal("keep", File.ReadAllText(Destination))
+    End Sub
+
+    <Fact>
+    Public Sub ExistingDestinationThatCannotBeRemovedStopsWithError()
+        File.WriteAllText(Destination, "keep")
+        Process.Start("chattr", "+i " & Destination).WaitForExit()
+        Ui.Answer = DialogResult.Yes
+        Try
+            Ui.Run(Sub() Clean(Ftyp, Atom("moov", Atom("udta", Atom("Xtra", B("x")))), Mdat))
+        Finally
+            Process.Start("chattr", "-i " & Destination).WaitForExit()
+        End Try
+        Assert.Equal(GetStringFromResource("ResStringOverwrite"), Ui.Messages(0))
+        Assert.Contains("clip_clean.mp4", Ui.Messages(1))
         Assert.Equal("keep", File.ReadAllText(Destination))
     End Sub
 

@@ -63,7 +63,7 @@ Friend Class Ui
     End Sub
 
     Private Sub WaitWhile(condition As Func(Of Boolean))
-        Dim deadline As Date = Now.AddSeconds(60)
+        Dim deadline As Date = Now.AddSeconds(600)
         Do
             Application.DoEvents()
             Thread.Sleep(10)
