@@ -91,10 +91,12 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub CleanReadsSourceOver2GB()
-        Dim head As Byte() = Ftyp.Concat(Atom("moov", Atom("udta", Atom("Xtra", B("x")), Mdat))).ToArray()
+        Dim xtra As Byte() = Atom("Xtra", B("x"))
+        Dim head As Byte() = Ftyp.Concat(Atom("moov", Atom("udta", xtra, Mdat))).ToArray()
+        Dim size As Long = Integer.MaxValue + 100L
         Using stream As FileStream = File.Create(Source)
             stream.Write(head, 0, head.Length)
-            stream.SetLength(Integer.MaxValue + 100L)
+            stream.SetLength(size)
         End Using
         Try
             Ui.Run(Sub()
@@ -103,9 +105,9 @@ Public Class MainFormTests
                    End Sub)
             Assert.StartsWith(GetStringFromResource("ResStringCleanSuccessful1"), Ui.Messages(0))
             Using reader As New BinaryReader(File.OpenRead(Destination))
-                Assert.Equal(Ftyp.Concat(Atom("moov", Atom("udta", Mdat))).ToArray(), reader.ReadBytes(head.Length - 9))
+                Assert.Equal(Ftyp.Concat(Atom("moov", Atom("udta", Mdat))).ToArray(), reader.ReadBytes(head.Length - xtra.Length))
             End Using
-            Assert.Equal(Integer.MaxValue + 100L - 9, New FileInfo(Destination).Length)
+            Assert.Equal(size - xtra.Length, New FileInfo(Destination).Length)
         Finally
             File.Delete(Source)
             File.Delete(Destination)
