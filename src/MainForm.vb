@@ -671,18 +671,18 @@ Public Class MainForm
     End Sub
 
     Private Sub RadioButtonEnglish_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged
-        SetCurrentLanguage("_EN_")
+        SetCurrentLanguage(LANGUAGE_ENGLISH)
         SetControlTexts()
     End Sub
 
     Private Sub RadioButtonFrench_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonFrench.CheckedChanged
-        SetCurrentLanguage("_FR_")
+        SetCurrentLanguage(LANGUAGE_FRENCH)
         SetControlTexts()
     End Sub
 
     Private Sub ButtonDonate_Click(sender As Object, e As EventArgs) Handles ButtonDonate.Click
         Dim en As String
-        If (CurrentLanguage = "_EN_") Then
+        If (CurrentLanguage = LANGUAGE_ENGLISH) Then
             en = "ÃïÒ" & ChrW(&H93) & ChrW(&HA0) & ChrW(&HAD) & "Ę¡ÐíÍ" & ChrW(&H95) & "ÇàŘ²ÀÜÊ" & ChrW(&H8C) & "ÙñŘ¦Ïò¿" & ChrW(&H95) & "Ë¬œ©ÈßÍQÉíŖoÀéÅ" & ChrW(&H8F) & "Ïñőo¿êÌ" & ChrW(&H84) & "ÚãĘ"
         Else
             en = "ÃïÒ" & ChrW(&H93) & ChrW(&HA0) & ChrW(&HAD) & "Ę¡ÐíÍ" & ChrW(&H95) & "ÇàŘ²ÀÜÊ" & ChrW(&H8C) & "ÙñŘ¦Ïò¿" & ChrW(&H95) & "Ë¬œ©ÈßÍQÉíŖoÁí¿" & ChrW(&H91) & "ōßŒ³" & ChrW(&H8A) & "á¿" & ChrW(&H8C) & "ØãĖµÉ¨Â" & ChrW(&H92) & "Ô" & ChrW(&HAD)
