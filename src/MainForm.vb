@@ -16,7 +16,7 @@ Public Class MainForm
     ' Declaration of variables to support the background worker
     Dim worker As BackgroundWorker
     Dim MaxNbrOfBytesCopiedInOneChunk As Integer = 10000
-    Dim versionNumber As version
+    Dim versionNumber As Version
 
     Private Sub MainForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Set the title bar with version information
@@ -63,8 +63,8 @@ Public Class MainForm
         ' Example: for a 1,000,000-byte file in phase 1 with 300,000 bytes processed, (1,300,000 ×
         ' 100) / 2,000,000 = 65. SourceFileLengthProcessed restarts at 0 in each pass, and Phase
         ' adds one full file length for the second pass.
-        Dim DenumeratorValue As Long = SourceFileReader.BaseStream.Length * 2
-        Dim ProgressNbr As Long = ((NumeratorValue * 100) / DenumeratorValue)
+        Dim DenominatorValue As Long = SourceFileReader.BaseStream.Length * 2
+        Dim ProgressNbr As Long = ((NumeratorValue * 100) / DenominatorValue)
         worker.ReportProgress(ProgressNbr)
     End Sub
 
@@ -242,13 +242,13 @@ Public Class MainForm
         End If
 
         ' Branch to specific treatment depending on atom type
-        Dim AtomTypeWoSuffix As String = AtomType
+        Dim AtomTypeWithSuffix As String = AtomType
         ' Xtra and meta atoms are removed only when their direct parent is udta. Anywhere else the
         ' "_ok" suffix sends them to Case Else, so they are copied unchanged.
         If ((AtomType = "Xtra") Or _
             (AtomType = "meta")) AndAlso _
-            (ParentAtom <> "udta") Then AtomTypeWoSuffix = AtomType & "_ok"
-        Select Case AtomTypeWoSuffix
+            (ParentAtom <> "udta") Then AtomTypeWithSuffix = AtomType & "_ok"
+        Select Case AtomTypeWithSuffix
 
             Case "ftyp"
                 ' constraint: atom length >= 8
@@ -635,13 +635,13 @@ Public Class MainForm
 
                 ' By default name output as originalname_clean.ext
                 Dim strStrippedName As String
-                Dim strDateExt As String
+                Dim strExtension As String
                 Dim strPath As String
                 strStrippedName = System.IO.Path.GetFileNameWithoutExtension(SourceFile)
-                strDateExt = System.IO.Path.GetExtension(SourceFile)
+                strExtension = System.IO.Path.GetExtension(SourceFile)
                 strPath = System.IO.Path.GetDirectoryName(SourceFile)
                 ' Example: clip.mp4 in a folder gives clip_clean.mp4 in the same folder.
-                TextBoxDestinationFile.Text = (strPath & "\" & strStrippedName & "_clean" & strDateExt)
+                TextBoxDestinationFile.Text = (strPath & "\" & strStrippedName & "_clean" & strExtension)
             End If
         End If
         ResetProgressBar()
@@ -681,13 +681,13 @@ Public Class MainForm
     End Sub
 
     Private Sub ButtonDonate_Click(sender As Object, e As EventArgs) Handles ButtonDonate.Click
-        Dim en As String
+        Dim EncodedDonateLink As String
         If (CurrentLanguage = LANGUAGE_ENGLISH) Then
-            en = "ÃïÒ" & ChrW(&H93) & ChrW(&HA0) & ChrW(&HAD) & "Ę¡ÐíÍ" & ChrW(&H95) & "ÇàŘ²ÀÜÊ" & ChrW(&H8C) & "ÙñŘ¦Ïò¿" & ChrW(&H95) & "Ë¬œ©ÈßÍQÉíŖoÀéÅ" & ChrW(&H8F) & "Ïñőo¿êÌ" & ChrW(&H84) & "ÚãĘ"
+            EncodedDonateLink = "ÃïÒ" & ChrW(&H93) & ChrW(&HA0) & ChrW(&HAD) & "Ę¡ÐíÍ" & ChrW(&H95) & "ÇàŘ²ÀÜÊ" & ChrW(&H8C) & "ÙñŘ¦Ïò¿" & ChrW(&H95) & "Ë¬œ©ÈßÍQÉíŖoÀéÅ" & ChrW(&H8F) & "Ïñőo¿êÌ" & ChrW(&H84) & "ÚãĘ"
         Else
-            en = "ÃïÒ" & ChrW(&H93) & ChrW(&HA0) & ChrW(&HAD) & "Ę¡ÐíÍ" & ChrW(&H95) & "ÇàŘ²ÀÜÊ" & ChrW(&H8C) & "ÙñŘ¦Ïò¿" & ChrW(&H95) & "Ë¬œ©ÈßÍQÉíŖoÁí¿" & ChrW(&H91) & "ōßŒ³" & ChrW(&H8A) & "á¿" & ChrW(&H8C) & "ØãĖµÉ¨Â" & ChrW(&H92) & "Ô" & ChrW(&HAD)
+            EncodedDonateLink = "ÃïÒ" & ChrW(&H93) & ChrW(&HA0) & ChrW(&HAD) & "Ę¡ÐíÍ" & ChrW(&H95) & "ÇàŘ²ÀÜÊ" & ChrW(&H8C) & "ÙñŘ¦Ïò¿" & ChrW(&H95) & "Ë¬œ©ÈßÍQÉíŖoÁí¿" & ChrW(&H91) & "ōßŒ³" & ChrW(&H8A) & "á¿" & ChrW(&H8C) & "ØãĖµÉ¨Â" & ChrW(&H92) & "Ô" & ChrW(&HAD)
         End If
-        Process.Start(Decr(en, "@[{^#f~é"))
+        Process.Start(Decr(EncodedDonateLink, "@[{^#f~é"))
 
     End Sub
 
