@@ -28,7 +28,7 @@ Public Class AboutForm
 
     Private Sub AboutForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim AssemblyVersion As Version
-        Dim s1, s2 As String
+        Dim EncodedInfoLink, EncodedDonateLink As String
 
 
         ' Clearing first puts the caret at the start in the box's regular font, so the two
@@ -42,21 +42,22 @@ Public Class AboutForm
         Me.RichTextBoxAbout.AppendText("""" + "MP4XtraAtomRemover" + """")
         ToggleBold()
 
-        ' In each language s2 is s1 followed by more characters. Decr works one character at a
-        ' time, so s2 decodes to s1's decoded text plus a suffix.
+        ' In each language EncodedDonateLink is EncodedInfoLink followed by more characters. Decr
+        ' works one character at a time, so EncodedDonateLink decodes to EncodedInfoLink's decoded
+        ' text plus a suffix.
         If CurrentLanguage = LANGUAGE_ENGLISH Then
-            s1 = "ÃïÒ" & ChrW(147) & ChrW(160) & ChrW(173) & "Ę¡" & ChrW(208) & ChrW(237) & ChrW(205) & ChrW(149) & ChrW(199) & ChrW(224) & "Ř²" & _
+            EncodedInfoLink = "ÃïÒ" & ChrW(147) & ChrW(160) & ChrW(173) & "Ę¡" & ChrW(208) & ChrW(237) & ChrW(205) & ChrW(149) & ChrW(199) & ChrW(224) & "Ř²" & _
                 ChrW(192) & ChrW(220) & "Ê" & ChrW(140) & ChrW(217) & ChrW(241) & "Ř¦Ï" & ChrW(242) & ChrW(191) & ChrW(149) & "Ë¬" & ChrW(339) & ChrW(169) & ChrW(200) & ChrW(223) & ChrW(205) & "Q" & ChrW(201) & ChrW(237) & _
                         "Ŗ" & "o" & ChrW(192) & ChrW(233) & ChrW(197) & ChrW(143) & ChrW(207) & ChrW(241) & ChrW(337)
-            s2 = "ÃïÒ" & ChrW(147) & ChrW(160) & ChrW(173) & "Ę¡" & ChrW(208) & ChrW(237) & ChrW(205) & ChrW(149) & ChrW(199) & ChrW(224) & "Ř²" & _
+            EncodedDonateLink = "ÃïÒ" & ChrW(147) & ChrW(160) & ChrW(173) & "Ę¡" & ChrW(208) & ChrW(237) & ChrW(205) & ChrW(149) & ChrW(199) & ChrW(224) & "Ř²" & _
                 ChrW(192) & ChrW(220) & "Ê" & ChrW(140) & ChrW(217) & ChrW(241) & "Ř¦Ï" & ChrW(242) & ChrW(191) & ChrW(149) & "Ë¬" & ChrW(339) & ChrW(169) & ChrW(200) & ChrW(223) & ChrW(205) & "Q" & ChrW(201) & ChrW(237) & _
                         "Ŗ" & "o" & ChrW(192) & ChrW(233) & ChrW(197) & ChrW(143) & ChrW(207) & ChrW(241) & ChrW(337) & "o" & ChrW(191) & ChrW(234) & ChrW(204) & ChrW(132) & ChrW(218) & ChrW(227) & "Ę"
 
         Else
-            s1 = "ÃïÒ" & ChrW(147) & ChrW(160) & ChrW(173) & "Ę¡" & ChrW(208) & ChrW(237) & ChrW(205) & ChrW(149) & ChrW(199) & ChrW(224) & "Ř²" & _
+            EncodedInfoLink = "ÃïÒ" & ChrW(147) & ChrW(160) & ChrW(173) & "Ę¡" & ChrW(208) & ChrW(237) & ChrW(205) & ChrW(149) & ChrW(199) & ChrW(224) & "Ř²" & _
                 ChrW(192) & ChrW(220) & "Ê" & ChrW(140) & ChrW(217) & ChrW(241) & "Ř¦Ï" & ChrW(242) & ChrW(191) & ChrW(149) & "Ë¬" & ChrW(339) & ChrW(169) & ChrW(200) & ChrW(223) & ChrW(205) & "Q" & ChrW(201) & ChrW(237) & _
                         "Ŗ" & "o" & ChrW(193) & ChrW(237) & ChrW(191) & ChrW(145) & ChrW(333) & ChrW(223) & ChrW(338) & ChrW(179) & ChrW(138)
-            s2 = "ÃïÒ" & ChrW(147) & ChrW(160) & ChrW(173) & "Ę¡" & ChrW(208) & ChrW(237) & ChrW(205) & ChrW(149) & ChrW(199) & ChrW(224) & "Ř²" & _
+            EncodedDonateLink = "ÃïÒ" & ChrW(147) & ChrW(160) & ChrW(173) & "Ę¡" & ChrW(208) & ChrW(237) & ChrW(205) & ChrW(149) & ChrW(199) & ChrW(224) & "Ř²" & _
                 ChrW(192) & ChrW(220) & "Ê" & ChrW(140) & ChrW(217) & ChrW(241) & "Ř¦Ï" & ChrW(242) & ChrW(191) & ChrW(149) & "Ë¬" & ChrW(339) & ChrW(169) & ChrW(200) & ChrW(223) & ChrW(205) & "Q" & ChrW(201) & ChrW(237) & _
                         "Ŗ" & "o" & ChrW(193) & ChrW(237) & ChrW(191) & ChrW(145) & ChrW(333) & ChrW(223) & ChrW(338) & ChrW(179) & ChrW(138) & ChrW(225) & ChrW(191) & ChrW(140) & ChrW(216) & ChrW(227) & ChrW(278) & ChrW(181) & ChrW(201) & ChrW(168) & ChrW(194) & ChrW(146) & ChrW(212) & ChrW(173)
 
@@ -76,10 +77,10 @@ Public Class AboutForm
         Me.RichTextBoxAbout.AppendText(GetStringFromResource("ResStringAbout3") + vbCrLf)
         Me.RichTextBoxAbout.AppendText(GetStringFromResource("ResStringAbout4") + vbCrLf)
         Me.RichTextBoxAbout.AppendText(vbCrLf)
-        Me.RichTextBoxAbout.AppendText(GetStringFromResource("ResStringAbout5") + " " & Decr(s2, "@[{^#f~é") & vbCrLf)
+        Me.RichTextBoxAbout.AppendText(GetStringFromResource("ResStringAbout5") + " " & Decr(EncodedDonateLink, "@[{^#f~é") & vbCrLf)
         Me.RichTextBoxAbout.AppendText(GetStringFromResource("ResStringAbout6") + vbCrLf)
         Me.RichTextBoxAbout.AppendText(vbCrLf)
-        Me.RichTextBoxAbout.AppendText(GetStringFromResource("ResStringAbout7") + " " & Decr(s1, "@[{^#f~é") & vbCrLf)
+        Me.RichTextBoxAbout.AppendText(GetStringFromResource("ResStringAbout7") + " " & Decr(EncodedInfoLink, "@[{^#f~é") & vbCrLf)
         Me.RichTextBoxAbout.AppendText(vbCrLf)
 
     End Sub
