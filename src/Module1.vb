@@ -47,33 +47,33 @@ Module Module1
         Return byts
     End Function
 
-    Function Encr(ByVal cipherTxt As String, ByVal key As String)
-        Dim encrptedTxt As String = ""
-        Dim NumCipher, NumKey As Integer
-        For i As Integer = 1 To cipherTxt.Length
-            NumCipher = AscW(GetChar(cipherTxt, i))
+    Function Encr(ByVal plainTxt As String, ByVal key As String)
+        Dim encryptedTxt As String = ""
+        Dim NumPlain, NumKey As Integer
+        For i As Integer = 1 To plainTxt.Length
+            NumPlain = AscW(GetChar(plainTxt, i))
             ' The key index is i Mod key.Length + 1, so with 8 key characters, text character 1
             ' uses key character 2 and character 8 uses key character 1. The key must be
             ' non-empty.
             NumKey = AscW(GetChar(key, i Mod key.Length + 1))
-            encrptedTxt &= ChrW(NumCipher + NumKey)
+            encryptedTxt &= ChrW(NumPlain + NumKey)
         Next
 
-        Return (encrptedTxt)
+        Return (encryptedTxt)
     End Function
 
     ''' <summary>
     ''' Subtracts the same key codes that Encr adds, so it undoes Encr when given the same key.
     ''' </summary>
     Function Decr(ByVal cipherTxt As String, ByVal key As String)
-        Dim decrptedTxt As String = ""
+        Dim decryptedTxt As String = ""
         Dim NumCipher, NumKey As Integer
         For i As Integer = 1 To cipherTxt.Length
             NumCipher = AscW(GetChar(cipherTxt, i))
             NumKey = AscW(GetChar(key, i Mod key.Length + 1))
-            decrptedTxt &= ChrW(NumCipher - NumKey)
+            decryptedTxt &= ChrW(NumCipher - NumKey)
         Next
-        Return (decrptedTxt)
+        Return (decryptedTxt)
     End Function
 
 End Module
