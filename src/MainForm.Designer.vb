@@ -36,7 +36,7 @@ Partial Class MainForm
         Me.BackgroundWorker1 = New System.ComponentModel.BackgroundWorker()
         Me.ButtonAbout = New System.Windows.Forms.Button()
         Me.ButtonDonate = New System.Windows.Forms.Button()
-        Me.RadioButton1 = New System.Windows.Forms.RadioButton()
+        Me.RadioButtonEnglish = New System.Windows.Forms.RadioButton()
         Me.RadioButtonFrench = New System.Windows.Forms.RadioButton()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
         Me.PictureBox2 = New System.Windows.Forms.PictureBox()
@@ -167,16 +167,16 @@ Partial Class MainForm
         Me.ButtonDonate.Text = "xxx"
         Me.ButtonDonate.UseVisualStyleBackColor = False
         '
-        'RadioButton1
+        'RadioButtonEnglish
         '
-        Me.RadioButton1.AutoSize = True
-        Me.RadioButton1.Checked = True
-        Me.RadioButton1.Location = New System.Drawing.Point(702, 27)
-        Me.RadioButton1.Name = "RadioButton1"
-        Me.RadioButton1.Size = New System.Drawing.Size(14, 13)
-        Me.RadioButton1.TabIndex = 8
-        Me.RadioButton1.TabStop = True
-        Me.RadioButton1.UseVisualStyleBackColor = True
+        Me.RadioButtonEnglish.AutoSize = True
+        Me.RadioButtonEnglish.Checked = True
+        Me.RadioButtonEnglish.Location = New System.Drawing.Point(702, 27)
+        Me.RadioButtonEnglish.Name = "RadioButtonEnglish"
+        Me.RadioButtonEnglish.Size = New System.Drawing.Size(14, 13)
+        Me.RadioButtonEnglish.TabIndex = 8
+        Me.RadioButtonEnglish.TabStop = True
+        Me.RadioButtonEnglish.UseVisualStyleBackColor = True
         '
         'RadioButtonFrench
         '
@@ -229,7 +229,7 @@ Partial Class MainForm
         Me.Controls.Add(Me.PictureBox2)
         Me.Controls.Add(Me.PictureBox1)
         Me.Controls.Add(Me.RadioButtonFrench)
-        Me.Controls.Add(Me.RadioButton1)
+        Me.Controls.Add(Me.RadioButtonEnglish)
         Me.Controls.Add(Me.ButtonDonate)
         Me.Controls.Add(Me.ButtonAbout)
         Me.Controls.Add(Me.Label4)
@@ -263,7 +263,7 @@ Partial Class MainForm
     Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
     Friend WithEvents ButtonAbout As System.Windows.Forms.Button
     Friend WithEvents ButtonDonate As System.Windows.Forms.Button
-    Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonEnglish As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButtonFrench As System.Windows.Forms.RadioButton
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox

@@ -670,7 +670,7 @@ Public Class MainForm
     Private Sub Main_Load(sender As Object, e As EventArgs) Handles MyBase.Load
     End Sub
 
-    Private Sub RadioButtonEnglish_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged
+    Private Sub RadioButtonEnglish_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonEnglish.CheckedChanged
         SetCurrentLanguage(LANGUAGE_ENGLISH)
         SetControlTexts()
     End Sub

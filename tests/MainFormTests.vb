@@ -58,7 +58,7 @@ Public Class MainFormTests
                        Assert.NotEqual(english(i), french(i))
                        Assert.DoesNotContain("XXXX", french(i))
                    Next
-                   Ui.Form.RadioButton1.PerformClick()
+                   Ui.Form.RadioButtonEnglish.PerformClick()
                    Assert.Equal(english, Captions())
                End Sub)
     End Sub
