@@ -73,10 +73,10 @@ Public Class MainForm
         Try
             ' word are written in network order (MSB transmitted first)
             Dim Byte0, Byte1, Byte2, Byte3 As UInteger
-            Byte0 = Convert.ToUInt32(SourceFileReader.ReadByte)
-            Byte1 = Convert.ToUInt32(SourceFileReader.ReadByte)
-            Byte2 = Convert.ToUInt32(SourceFileReader.ReadByte)
-            Byte3 = Convert.ToUInt32(SourceFileReader.ReadByte)
+            Byte0 = SourceFileReader.ReadByte
+            Byte1 = SourceFileReader.ReadByte
+            Byte2 = SourceFileReader.ReadByte
+            Byte3 = SourceFileReader.ReadByte
             SourceFileLengthProcessed = SourceFileLengthProcessed + 4
             UpdateProgressBar(SourceFileReader)
             ' Example: bytes 00 00 01 20 give 288.

@@ -59,7 +59,7 @@ Module Module1
             encryptedTxt &= ChrW(NumPlain + NumKey)
         Next
 
-        Return (encryptedTxt)
+        Return encryptedTxt
     End Function
 
     ''' <summary>
@@ -73,7 +73,7 @@ Module Module1
             NumKey = AscW(GetChar(key, i Mod key.Length + 1))
             decryptedTxt &= ChrW(NumCipher - NumKey)
         Next
-        Return (decryptedTxt)
+        Return decryptedTxt
     End Function
 
 End Module
